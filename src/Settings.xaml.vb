@@ -16,6 +16,14 @@ Partial Public Class Settings
     Sub New()
         MyBase.New()
         InitializeComponent()
+        ApplicationTitle.Text = AppResources.Resources.AppName
+        PageTitle.Text = AppResources.Resources.SettingsTitle
+        LastMenstruationDP.Header = AppResources.Resources.LastMentruationDateLabel
+        ChooseSexLP.Header = AppResources.Resources.ChooseSexLabel
+        ' In MainPage's order: 0 grey, 1 blue, 2 pink.
+        LightGrey.Content = AppResources.Resources.Undefined
+        LightBlue.Content = AppResources.Resources.Male
+        Pink.Content = AppResources.Resources.Female
         
         ' restore settings
         If appSettings.LastMenstruationSetting <> DateTime.MinValue Then
