@@ -155,4 +155,15 @@ Public Class PagesTests
             Assert.Equal((Date.Today.AddDays(-20), 2), (stored.LastMenstruationSetting, stored.ListBoxSetting))
         End If
     End Sub
+
+    <Fact>
+    Public Sub AboutMenuItemOpensAboutPageAndBackKeyReturns()
+        Dim frame = Start()
+        Tap(frame, Resources.About)
+        Assert.IsType(Of About)(frame.Content)
+        Assert.Equal({Resources.AppName, Resources.About, Resources.Goals, Resources.VersionLabel},
+                     {Text(frame, "ApplicationTitle"), Text(frame, "PageTitle"), Text(frame, "TBGoals"), Text(frame, "TBVersion")})
+        frame.GoBack()
+        Assert.IsType(Of MainPage)(frame.Content)
+    End Sub
 End Class
