@@ -14,12 +14,16 @@ Module Program
             Dim command = line.Split(" "c)(0), argument = line.Substring(command.Length).Trim()
             Select Case command
                 Case "tap"
-                    Dim item = If(page.ApplicationBar?.Buttons.Concat(page.ApplicationBar.MenuItems).FirstOrDefault(Function(i) i.Text = argument), Nothing)
+                    Dim item = page.ApplicationBar?.Buttons.Concat(page.ApplicationBar.MenuItems).FirstOrDefault(Function(i) i.Text = argument)
                     If item Is Nothing Then Console.WriteLine("no app bar item " & argument) Else item.Tap()
                 Case "date"
-                    Elements(page).OfType(Of DatePicker)().First().Value = Date.ParseExact(argument, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
+                    For Each picker In Elements(page).OfType(Of DatePicker)()
+                        picker.Value = Date.ParseExact(argument, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
+                    Next
                 Case "pick"
-                    Elements(page).OfType(Of ListPicker)().First().SelectedIndex = CInt(argument)
+                    For Each picker In Elements(page).OfType(Of ListPicker)()
+                        picker.SelectedIndex = CInt(argument)
+                    Next
                 Case "back"
                     If Not frame.CanGoBack Then Exit Do
                     frame.GoBack()

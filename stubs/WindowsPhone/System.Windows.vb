@@ -59,7 +59,6 @@ Namespace System.Windows
     End Enum
 
     Public Enum MessageBoxResult
-        None
         OK
         Cancel
     End Enum
