@@ -68,8 +68,8 @@ Partial Public Class MainPage
         Else
             ' Both dates are cut to midnight, so the difference is a whole number of days whatever
             ' the time of day.
-            Dim lasmenst As DateTime = DateTime.Now.Date
-            Dim DateDiff As TimeSpan = lasmenst - appSettings.LastMenstruationSetting.Date
+            Dim today As DateTime = DateTime.Now.Date
+            Dim DateDiff As TimeSpan = today - appSettings.LastMenstruationSetting.Date
 
             Dim TotalDays As Integer = DateDiff.Days
             Dim TotalWeeks As Integer = 0
