@@ -73,17 +73,17 @@ Partial Public Class MainPage
 
             Dim TotalDays As Integer = DateDiff.Days
             Dim TotalWeeks As Integer = 0
-            Dim TotalReminderDays As Integer = 0
+            Dim TotalRemainderDays As Integer = 0
 
             ' A future date gives a negative count, and today gives zero; both show 0 weeks 0
             ' days. Example: 45 days gives 6 weeks 3 days.
             If TotalDays > 0 Then
                 TotalWeeks = TotalDays \ 7
-                TotalReminderDays = TotalDays Mod 7
+                TotalRemainderDays = TotalDays Mod 7
             End If
 
             ' The format string takes weeks as {0} and days as {1}.
-            result = String.Format(AppResources.Resources.PositiveResult, TotalWeeks, TotalReminderDays)
+            result = String.Format(AppResources.Resources.PositiveResult, TotalWeeks, TotalRemainderDays)
 
             Dim gcalendar As New GregorianCalendar()
             ' The due date is 40 weeks (280 days) after the saved date. Example: 1 March plus 280
