@@ -90,8 +90,8 @@ Partial Public Class Settings
             ' The "/" division gives a fraction and CInt rounds to the nearest whole number. So
             ' 297 days (42.43) counts as 42 weeks and passes, but 298 days (42.57) counts as 43
             ' and is refused.
-            Dim weeksLeft As Integer = CInt(diffDates.Days / 7)
-            If weeksLeft > 42 Then
+            Dim weeksAgo As Integer = CInt(diffDates.Days / 7)
+            If weeksAgo > 42 Then
                 MessageBox.Show(AppResources.Resources.TooOldDateError, AppResources.Resources.MessageBoxCaption, MessageBoxButton.OK)
                 Return False
             End If
