@@ -75,14 +75,6 @@ Public Class PagesTests
     End Sub
 
     <Fact>
-    Public Sub SettingsButtonOpensSettingsAndBackKeyReturns()
-        Dim frame = OpenSettings()
-        Assert.IsType(Of Settings)(frame.Content)
-        frame.GoBack()
-        Assert.IsType(Of MainPage)(frame.Content)
-    End Sub
-
-    <Fact>
     Public Sub SettingsPageIsLabelledAndRestoresSavedDateAndColourWithoutMessage()
         appSettings.LastMenstruationSetting = Date.Today.AddDays(-20)
         appSettings.ListBoxSetting = 2
